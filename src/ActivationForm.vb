@@ -34,7 +34,7 @@ Public Class ActivationForm
             Me.ActivateButton.BackColor = Color.RoyalBlue
             Me.BuyNowButton.BackColor = Color.ForestGreen
             Me.ContinueButton.BackColor = Color.RoyalBlue
-            ControlHelper.ApplyLogo(Me.Logo)
+            ControlHelper.ScaleImage(Me.Logo)
 
             'Add image
             Dim newImage = CType(Me.TrialPicture.Image, Bitmap)

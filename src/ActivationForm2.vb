@@ -39,7 +39,7 @@ Partial Class ActivationForm2
         BuyNowButton.Enabled = False
         ' The inputs are disabled before this, so the disabled state repaints and no further
         ' clicks or Enter presses can re-enter while activation runs.
-        AppContext.Application.DoEvents()
+        My.Application.DoEvents()
 
         'Try to activate access code
         If AppState.ActivateProduct("", Trim(CodeTextBox.Text)) Then
@@ -56,7 +56,7 @@ Partial Class ActivationForm2
             ' The replacement image needs scaling again.
             ControlHelper.ScaleImage(LogoPictureBox)
 
-            AppContext.Forms.MainForm.Text = AppSettings.AppInfo.App_Activated_Title
+            My.Forms.ScreenCaptureForm.Text = AppSettings.AppInfo.App_Activated_Title
 
             Beep()
             CancelButton.Focus()

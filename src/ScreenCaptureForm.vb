@@ -312,7 +312,7 @@ Public Class ScreenCaptureForm
                 Dim Activation As New ActivationForm()
                 ActivationResult = Activation.ShowDialog(Me)
                 If ActivationResult = DialogResult.OK Then
-                    My.Forms.RegistrationForm.ShowDialog(Me)
+                    My.Forms.ActivationForm2.ShowDialog(Me)
                 End If
             End If
 
