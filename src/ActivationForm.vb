@@ -1,8 +1,9 @@
 Public Class ActivationForm
 
     Private Sub Screen_Activated_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        ' Only a user close maps to Cancel, so the button clicks keep their own results.
-        If e.CloseReason = CloseReason.UserClosing Then
+        ' Only a user close maps to Cancel, so the button clicks keep their own results. Mono
+        ' reports UserClosing for those too, so a result already set marks a button click.
+        If e.CloseReason = CloseReason.UserClosing And Me.DialogResult = DialogResult.None Then
             Me.DialogResult = DialogResult.Cancel
             Me.Dispose()
         End If

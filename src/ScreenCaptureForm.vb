@@ -356,7 +356,7 @@ Public Class ScreenCaptureForm
             ' Clipboard output writes no file, so format, folder and the open-image option do not
             ' apply.
             If CopyToClipboardCheckBox.Checked Then
-                Clipboard.SetImage(CapturedImage)
+                Clipboard.SetImage(New Bitmap(CapturedImage))
             Else
                 ' The format comes from the settings, not the combo box. A value matching none of
                 ' the branches writes no file, and the FileExists check below then skips opening
