@@ -1,0 +1,126 @@
+Imports System.Drawing.Imaging
+Imports Microsoft.Win32
+
+''' <summary>
+''' The three captures, from the main window's buttons to the saved file.
+''' </summary>
+Public Class CaptureTests
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = NewFolder()
+
+    Private Function SavedNames() As String()
+        Return Directory.GetFiles(Folder).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub FullScreenIsSavedWatermarkedUnderAFreeNameInAFolderCreatedIfNeeded()
+        Dim Main As ScreenCaptureForm = OpenMain(Folder)
+        Directory.Delete(Folder)
+        Capture(Main, Main.ScreenButton)
+        Capture(Main, Main.ScreenButton)
+
+        Dim Name As String = "Screenshot_" & DateTime.Now.ToShortDateString().Replace("/", "-")
+        Assert.Equal({Name & ".png", Name & "_1.png"}, SavedNames())
+        Using Saved As New Bitmap(Path.Combine(Folder, Name & ".png"))
+            Assert.Equal(Screen.PrimaryScreen.Bounds.Size, Saved.Size)
+            ' The screen is black once the window hides; the watermark's band lightens its middle.
+            Assert.NotEqual(Saved.GetPixel(0, 0).ToArgb(), Saved.GetPixel(0, Saved.Height \ 2).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheCustomAreaCoversTheWorkingAreaAndItsCaptureButtonSavesIt()
+        Dim Main As ScreenCaptureForm = OpenMain(Folder)
+        Dim Shown As Rectangle
+        Dim Label As String = Nothing
+        OnOpen(Of CaptureOverlay)(Sub(overlay)
+                                      overlay.Refresh()
+                                      Shown = overlay.Bounds
+                                      Label = overlay.SizeLabel.Text
+                                      overlay.CaptureButton.PerformClick()
+                                  End Sub)
+        Capture(Main, Main.AreaButton)
+
+        Dim Working As Rectangle = Screen.PrimaryScreen.WorkingArea
+        Assert.Equal(New Rectangle(0, 0, Working.Width, Working.Height), Shown)
+        Assert.Equal("Size: " & Working.Width & " x " & Working.Height, Label)
+        Using Saved As New Bitmap(Path.Combine(Folder, SavedNames().Single()))
+            Assert.Equal(Working.Size, Saved.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EscapeCancelsTheCustomAreaAndNothingIsSaved()
+        Dim Main As ScreenCaptureForm = OpenMain(Folder)
+        Dim Reminded As Boolean = False
+        OnOpen(Of ActivationForm)(Sub(reminder) Reminded = True)
+        OnOpen(Of CaptureOverlay)(Sub(overlay) Raise(overlay, "OnKeyDown", New KeyEventArgs(Keys.Escape)))
+        Main.AreaButton.PerformClick()
+        WaitFor(Function() Main.Visible)
+
+        Assert.False(Reminded)
+        Assert.Empty(SavedNames())
+    End Sub
+
+    <Fact>
+    Public Sub TheActiveWindowSavesExactlyTheFocusedWindow()
+        Dim Main As ScreenCaptureForm = OpenMain(Folder)
+        Dim Target As New Form With {.BackColor = Color.Lime, .StartPosition = FormStartPosition.Manual, .Location = New Point(100, 100), .Size = New Size(300, 200)}
+        Target.Show()
+        Target.Activate()
+        WaitFor(Function() Form.ActiveForm Is Target)
+        Capture(Main, Main.WindowButton)
+
+        Using Saved As New Bitmap(Path.Combine(Folder, SavedNames().Single()))
+            Assert.Equal(Target.ClientSize, Saved.Size)
+            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(1, 1).ToArgb())
+            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(Saved.Width - 2, Saved.Height - 2).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThePickedFormatIsTheSavedFilesRealFormat()
+        Dim Main As ScreenCaptureForm = OpenMain(Folder)
+        Main.FormatComboBox.SelectedItem = "JPEG (.jpg)"
+        Capture(Main, Main.ScreenButton)
+
+        Dim Name As String = SavedNames().Single()
+        Assert.EndsWith(".jpg", Name)
+        Using Saved As Image = Image.FromFile(Path.Combine(Folder, Name))
+            Assert.Equal(ImageFormat.Jpeg.Guid, Saved.RawFormat.Guid)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopyToClipboardDisablesTheSaveOptionsAndWritesNoFile()
+        Dim Main As ScreenCaptureForm = OpenMain(Folder)
+        Clipboard.Clear()
+        Main.CopyToClipboardCheckBox.Checked = True
+        Assert.False(Main.FormatComboBox.Enabled Or Main.LocationComboBox.Enabled Or Main.BrowseButton.Enabled Or Main.OpenOutputButton.Enabled Or Main.OpenImageCheckBox.Enabled)
+        Capture(Main, Main.ScreenButton)
+
+        Assert.True(Clipboard.ContainsImage())
+        Assert.Empty(SavedNames())
+        Main.CopyToClipboardCheckBox.Checked = False
+        Assert.True(Main.FormatComboBox.Enabled And Main.LocationComboBox.Enabled And Main.OpenImageCheckBox.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub TheLanguageInTheRegistrySetsTheCultureOfTheFileNamesDate()
+        Registry.SetValue(AppSettings.AppInfo.RegistryPath, "Language", "German")
+        Try
+            Dim Main As ScreenCaptureForm = OpenMain(Folder)
+            Capture(Main, Main.ScreenButton)
+        Finally
+            Registry.SetValue(AppSettings.AppInfo.RegistryPath, "Language", "")
+        End Try
+
+        Assert.Equal({"Screenshot_" & DateTime.Now.ToString("dd.MM.yyyy") & ".png"}, SavedNames())
+    End Sub
+
+End Class
