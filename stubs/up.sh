@@ -10,5 +10,6 @@ dotnet build "$STUBS/LicenceServer/LicenceServer.vbproj" -v q -nologo
 export REPORT_FILE="${REPORT_FILE:-${TMPDIR:-/tmp}/screen-capture-reports.txt}"
 mono "$STUBS/LicenceServer/bin/Debug/net48/LicenceServer.exe" 47310 "$REPORT_FILE" &
 LICENCE_SERVER=$!
-trap 'kill $LICENCE_SERVER' EXIT
+trap 'kill $LICENCE_SERVER 2>/dev/null || true' EXIT
+for _ in $(seq 50); do (echo > /dev/tcp/127.0.0.1/47310) 2>/dev/null && break; sleep 0.1; done
 export PATH="$STUBS:$PATH"
