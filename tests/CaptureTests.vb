@@ -1,6 +1,3 @@
-Imports System.Drawing.Imaging
-Imports Microsoft.Win32
-
 ''' <summary>
 ''' The three captures, from the main window's buttons to the saved file.
 ''' </summary>

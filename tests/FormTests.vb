@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 ''' <summary>
 ''' The main window's other jobs, the activation dialogs, the debug window and the error window.
 ''' </summary>

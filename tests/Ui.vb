@@ -1,7 +1,3 @@
-Imports System.Reflection
-
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Drives the program's forms as a user would: pumps their messages, answers their dialogs and
 ''' raises the window system's events.
