@@ -1,5 +1,6 @@
 /* Stand-in for user32.dll on X11: GetForegroundWindow and GetWindowRect, the two calls of
- * ScreenGrabber. Mono looks for "user32.dll" as libuser32.dll.so beside App.exe first.
+ * ScreenGrabber. Mono answers for "user32.dll" with a library of its own, so src/App.config maps
+ * it to libuser32.dll.so beside App.exe.
  * Build: gcc -shared -fPIC -o <App.exe folder>/libuser32.dll.so stubs/user32.c -lX11 */
 #include <stdint.h>
 #include <X11/Xlib.h>
