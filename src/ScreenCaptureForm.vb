@@ -291,6 +291,13 @@ Public Class ScreenCaptureForm
                 ' area.
                 Overlay = New CaptureOverlay With {._restoredLeft = LastCapture_Left, ._restoredTop = LastCapture_Top, ._restoredWidth = LastCapture_Width, ._restoredHeight = LastCapture_Height, .Size = New Size(LastCapture_Width, LastCapture_Height)}
                 If Overlay.ShowDialog(Me) = DialogResult.OK Then
+                    ' The overlay leaves the screen before the area beneath it is copied, as the
+                    ' main window does before the other captures: its removal goes out, and after
+                    ' the same wait the windows it covered have drawn themselves again.
+                    Overlay.Dispose()
+                    My.Application.DoEvents()
+                    Thread.Sleep(StartTimer.Interval)
+                    My.Application.DoEvents()
                     CapturedImage = Grabber.CaptureArea(False, New Size(10, 10), New Point(10, 10), New Point(Overlay._restoredLeft, Overlay._restoredTop), New Rectangle(0, 0, Overlay._restoredWidth, Overlay._restoredHeight))
                     ' The area is remembered only when the overlay returns OK, and only for this
                     ' session, since these fields are never saved.
@@ -298,7 +305,6 @@ Public Class ScreenCaptureForm
                     LastCapture_Top = Overlay._restoredTop
                     LastCapture_Width = Overlay._restoredWidth
                     LastCapture_Height = Overlay._restoredHeight
-                    Overlay.Dispose()
                 Else
                     Overlay.Dispose()
                     MyBase.Show()

@@ -31,14 +31,20 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
-    Public Sub TheCustomAreaCoversTheWorkingAreaAndItsCaptureButtonSavesIt()
+    Public Sub TheCustomAreaCoversTheWorkingAreaAndItsCaptureButtonSavesTheScreenBeneathIt()
         Dim Main As ScreenCaptureForm = OpenMain(Folder)
+        Dim Beneath As New Form With {.BackColor = Color.Lime, .StartPosition = FormStartPosition.Manual, .Location = New Point(100, 100), .Size = New Size(300, 200)}
+        Beneath.Show()
+        WaitFor(Function() Form.ActiveForm Is Beneath)
+        Dim Area As Rectangle = Rectangle.Inflate(Beneath.RectangleToScreen(Beneath.ClientRectangle), -20, -20)
         Dim Shown As Rectangle
         Dim Label As String = Nothing
         OnOpen(Of CaptureOverlay)(Sub(overlay)
                                       overlay.Refresh()
                                       Shown = overlay.Bounds
                                       Label = overlay.SizeLabel.Text
+                                      overlay.Bounds = Area
+                                      overlay.Refresh()
                                       overlay.CaptureButton.PerformClick()
                                   End Sub)
         Capture(Main, Main.AreaButton)
@@ -47,7 +53,10 @@ Public Class CaptureTests
         Assert.Equal(New Rectangle(0, 0, Working.Width, Working.Height), Shown)
         Assert.Equal("Size: " & Working.Width & " x " & Working.Height, Label)
         Using Saved As New Bitmap(Path.Combine(Folder, SavedNames().Single()))
-            Assert.Equal(Working.Size, Saved.Size)
+            Assert.Equal(Area.Size, Saved.Size)
+            ' Away from the watermark's band, the window beneath the area, not the overlay.
+            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(1, 1).ToArgb())
+            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(Saved.Width - 2, Saved.Height - 2).ToArgb())
         End Using
     End Sub
 
