@@ -119,7 +119,7 @@ Public Class FormTests
     Public Sub TheLicenceServerRefusesATypedCodeAndTheInputsComeBack()
         Dim CodeEntry As New ActivationForm2()
         CodeEntry.Show()
-        WaitFor(Function() CodeEntry.CodeTextBox.Focused)
+        WaitFor(Function() Form.ActiveForm Is CodeEntry AndAlso CodeEntry.CodeTextBox.Focused)
         SendKeys.SendWait("ab c{ENTER}")
 
         Assert.Equal("ABC", CodeEntry.CodeTextBox.Text)
