@@ -10,6 +10,17 @@ Public Class CaptureTests
         Return Directory.GetFiles(Folder).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray()
     End Function
 
+    ''' <summary>
+    ''' The one saved file has this size, and Lime corners away from the watermark's band.
+    ''' </summary>
+    Private Sub AssertSavedIsLime(ByVal size As Size)
+        Using Saved As New Bitmap(Path.Combine(Folder, SavedNames().Single()))
+            Assert.Equal(size, Saved.Size)
+            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(1, 1).ToArgb())
+            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(Saved.Width - 2, Saved.Height - 2).ToArgb())
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub
@@ -52,12 +63,8 @@ Public Class CaptureTests
         Dim Working As Rectangle = Screen.PrimaryScreen.WorkingArea
         Assert.Equal(New Rectangle(0, 0, Working.Width, Working.Height), Shown)
         Assert.Equal("Size: " & Working.Width & " x " & Working.Height, Label)
-        Using Saved As New Bitmap(Path.Combine(Folder, SavedNames().Single()))
-            Assert.Equal(Area.Size, Saved.Size)
-            ' Away from the watermark's band, the window beneath the area, not the overlay.
-            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(1, 1).ToArgb())
-            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(Saved.Width - 2, Saved.Height - 2).ToArgb())
-        End Using
+        ' The window beneath the area, not the overlay.
+        AssertSavedIsLime(Area.Size)
     End Sub
 
     <Fact>
@@ -82,11 +89,7 @@ Public Class CaptureTests
         WaitFor(Function() Form.ActiveForm Is Target)
         Capture(Main, Main.WindowButton)
 
-        Using Saved As New Bitmap(Path.Combine(Folder, SavedNames().Single()))
-            Assert.Equal(Target.ClientSize, Saved.Size)
-            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(1, 1).ToArgb())
-            Assert.Equal(Color.Lime.ToArgb(), Saved.GetPixel(Saved.Width - 2, Saved.Height - 2).ToArgb())
-        End Using
+        AssertSavedIsLime(Target.ClientSize)
     End Sub
 
     <Fact>
