@@ -11,6 +11,17 @@ Public Class CaptureTests
     End Function
 
     ''' <summary>
+    ''' Shows a Lime window at 100, 100, as another program's, and waits until it is active.
+    ''' </summary>
+    Private Function ShowLimeWindow() As Form
+        Dim Window As New Form With {.BackColor = Color.Lime, .StartPosition = FormStartPosition.Manual, .Location = New Point(100, 100), .Size = New Size(300, 200)}
+        Window.Show()
+        Window.Activate()
+        WaitFor(Function() Form.ActiveForm Is Window)
+        Return Window
+    End Function
+
+    ''' <summary>
     ''' The one saved file has this size, and Lime corners away from the watermark's band.
     ''' </summary>
     Private Sub AssertSavedIsLime(ByVal size As Size)
@@ -44,9 +55,7 @@ Public Class CaptureTests
     <Fact>
     Public Sub TheCustomAreaCoversTheWorkingAreaAndItsCaptureButtonSavesTheScreenBeneathIt()
         Dim Main As ScreenCaptureForm = OpenMain(Folder)
-        Dim Beneath As New Form With {.BackColor = Color.Lime, .StartPosition = FormStartPosition.Manual, .Location = New Point(100, 100), .Size = New Size(300, 200)}
-        Beneath.Show()
-        WaitFor(Function() Form.ActiveForm Is Beneath)
+        Dim Beneath As Form = ShowLimeWindow()
         Dim Area As Rectangle = Rectangle.Inflate(Beneath.RectangleToScreen(Beneath.ClientRectangle), -20, -20)
         Dim Shown As Rectangle
         Dim Label As String = Nothing
@@ -83,10 +92,7 @@ Public Class CaptureTests
     <Fact>
     Public Sub TheActiveWindowSavesExactlyTheFocusedWindow()
         Dim Main As ScreenCaptureForm = OpenMain(Folder)
-        Dim Target As New Form With {.BackColor = Color.Lime, .StartPosition = FormStartPosition.Manual, .Location = New Point(100, 100), .Size = New Size(300, 200)}
-        Target.Show()
-        Target.Activate()
-        WaitFor(Function() Form.ActiveForm Is Target)
+        Dim Target As Form = ShowLimeWindow()
         Capture(Main, Main.WindowButton)
 
         AssertSavedIsLime(Target.ClientSize)
