@@ -95,12 +95,13 @@ Public Class CaptureOverlay
             ' this borderless form, and any other point falls through to the base handler.
             If m.Msg = 132 Then
                 ' LParam packs screen X in the low word and Y in the high word. The mask reads X
-                ' as unsigned, so a negative X comes out as a large positive number.
+                ' as unsigned, so a negative X comes out 65536 too large.
                 Dim pos As Point = New Point(m.LParam.ToInt32() And 65535, m.LParam.ToInt32() >> 16)
                 pos = PointToClient(pos)
-                Dim loc As Point = Location
                 'перемещение курсора +рамки изменение размера
-                If loc.X >= 0 Then
+                ' Bit 15 is the sign of the cursor's X. Only a negative X, wherever the form lies,
+                ' takes the 65536 back below.
+                If (m.LParam.ToInt32() And 32768) = 0 Then
                     ' The centre zone reaches penSize on each side of the middle, twice the
                     ' painted square. It is tested first, so it wins over a corner on a small
                     ' form.
@@ -127,23 +128,23 @@ Public Class CaptureOverlay
                         Return
                     End If
                 Else
-                    If pos.X - 65535 >= ClientSize.Width \ 2 - penSize AndAlso pos.Y >= ClientSize.Height \ 2 - penSize AndAlso pos.X - 65535 <= ClientSize.Width \ 2 + penSize AndAlso pos.Y <= ClientSize.Height \ 2 + penSize Then
+                    If pos.X - 65536 >= ClientSize.Width \ 2 - penSize AndAlso pos.Y >= ClientSize.Height \ 2 - penSize AndAlso pos.X - 65536 <= ClientSize.Width \ 2 + penSize AndAlso pos.Y <= ClientSize.Height \ 2 + penSize Then
                         m.Result = New IntPtr(HTCAPTION)
                         Return
                     End If
-                    If pos.X - 65535 >= ClientSize.Width - penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
+                    If pos.X - 65536 >= ClientSize.Width - penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
                         m.Result = New IntPtr(HTBOTTOMRIGHT)
                         Return
                     End If
-                    If pos.X - 65535 <= penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
+                    If pos.X - 65536 <= penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
                         m.Result = New IntPtr(HTBOTTOMLEFT)
                         Return
                     End If
-                    If pos.X - 65535 >= ClientSize.Width - penSize AndAlso pos.Y <= penSize Then
+                    If pos.X - 65536 >= ClientSize.Width - penSize AndAlso pos.Y <= penSize Then
                         m.Result = New IntPtr(HTTOPRIGHT)
                         Return
                     End If
-                    If pos.X - 65535 <= penSize AndAlso pos.Y <= penSize Then
+                    If pos.X - 65536 <= penSize AndAlso pos.Y <= penSize Then
                         m.Result = New IntPtr(HTTOPLEFT)
                         Return
                     End If

@@ -90,6 +90,25 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub PartlyOffTheLeftEdgeTheAreaMovesByItsCentreAndResizesByItsCorner()
+        Dim Overlay As New CaptureOverlay()
+        Overlay.Show()
+        Overlay.Bounds = New Rectangle(-100, 40, 400, 300)
+        WaitFor(Function() Overlay.PointToClient(Point.Empty) = New Point(100, -40))
+        ' Asks where a screen point falls, as the window system does with WM_NCHITTEST.
+        Dim HitTest = Function(x As Integer, y As Integer)
+                          Dim Args() As Object = {Message.Create(Overlay.Handle, 132, IntPtr.Zero, New IntPtr((y << 16) Or (x And 65535)))}
+                          GetType(CaptureOverlay).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Overlay, Args)
+                          Return CType(Args(0), Message).Result.ToInt32()
+                      End Function
+
+        ' The centre handle moves it (HTCAPTION), and the bottom-right one resizes it from that
+        ' corner (HTBOTTOMRIGHT), not from the left.
+        Assert.Equal(2, HitTest(100, 190))
+        Assert.Equal(17, HitTest(290, 335))
+    End Sub
+
+    <Fact>
     Public Sub TheActiveWindowSavesExactlyTheFocusedWindow()
         Dim Main As ScreenCaptureForm = OpenMain(Folder)
         Dim Target As Form = ShowLimeWindow()
