@@ -100,18 +100,19 @@ Public Class ScreenCaptureForm
 
             'Fill the list of save locations
             LocationComboBox.Items.Clear()
-            ' Without any stored history, the list starts with Pictures, Documents and Desktop.
-            ' Stored folders that no longer exist are dropped.
-            If AppSettings.AppInfo.Save_LocationHistory Is Nothing Then
-                LocationComboBox.Items.Add(Environment.GetFolderPath(Environment.SpecialFolder.MyPictures))
-                LocationComboBox.Items.Add(Environment.GetFolderPath(Environment.SpecialFolder.Personal))
-                LocationComboBox.Items.Add(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
-            Else
+            ' Stored folders that no longer exist are dropped. Without any stored history, or with
+            ' none of its folders left, the list starts with Pictures, Documents and Desktop.
+            If AppSettings.AppInfo.Save_LocationHistory IsNot Nothing Then
                 For Each Location As String In AppSettings.AppInfo.Save_LocationHistory
                     If My.Computer.FileSystem.DirectoryExists(Location) Then
                         LocationComboBox.Items.Add(Location)
                     End If
                 Next
+            End If
+            If LocationComboBox.Items.Count = 0 Then
+                LocationComboBox.Items.Add(Environment.GetFolderPath(Environment.SpecialFolder.MyPictures))
+                LocationComboBox.Items.Add(Environment.GetFolderPath(Environment.SpecialFolder.Personal))
+                LocationComboBox.Items.Add(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
             End If
 
             ' An empty value, or a folder no longer in the list, falls back to the first entry.

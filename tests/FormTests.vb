@@ -173,6 +173,17 @@ Public Class FormTests
         NextRun.Show()
         Assert.Equal({Folder, Chosen}, NextRun.LocationComboBox.Items.Cast(Of String)())
         Assert.Equal(Chosen, NextRun.LocationComboBox.Text)
+
+        ' Once none of them is left, the list starts again from the defaults. An error box from
+        ' the load is closed, so that the check fails instead of waiting on it.
+        Directory.Delete(Folder, True)
+        Dim ErrorBoxCloser As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler ErrorBoxCloser.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) Not TypeOf f Is ScreenCaptureForm).ToList().ForEach(Sub(f) f.Close())
+        Dim LastRun As New ScreenCaptureForm()
+        LastRun.Show()
+        ErrorBoxCloser.Dispose()
+        Assert.Equal({Environment.GetFolderPath(Environment.SpecialFolder.MyPictures), Environment.GetFolderPath(Environment.SpecialFolder.Personal), Environment.GetFolderPath(Environment.SpecialFolder.Desktop)}, LastRun.LocationComboBox.Items.Cast(Of String)())
+        Assert.Equal(0, LastRun.LocationComboBox.SelectedIndex)
     End Sub
 
     <Fact>
