@@ -53,7 +53,10 @@ Public Class ActivationForm
                 ' the image width. For example, if 20 first reaches it, 19 is used. If even 6
                 ' reaches it, 5 is used.
                 For iFontSize As Integer = 6 To 48
-                    Dim meas As SizeF = g.MeasureString(msg, New Font(FontName, iFontSize, FontStyle.Regular))
+                    Dim meas As SizeF
+                    Using measFont As New Font(FontName, iFontSize, FontStyle.Regular)
+                        meas = g.MeasureString(msg, measFont)
+                    End Using
                     If meas.Width >= newImage.Width Then
                         fontSize = iFontSize - 1
                         Exit For
@@ -62,13 +65,15 @@ Public Class ActivationForm
                 ' No size reached the width, so the largest size is used.
                 If fontSize = 0 Then fontSize = 48
 
-                rectf = g.MeasureString(msg, New Font(FontName, fontSize, FontStyle.Regular))
-                yoffset = newImage.Height \ 2 - rectf.Height \ 2
-                xoffset = newImage.Width \ 2 - rectf.Width \ 2
-                ' The band runs from one text height above the centre to one below, so the centred
-                ' text sits inside it.
-                g.FillRectangle(New SolidBrush(Color.FromArgb(120, 40, 40, 40)), New Rectangle(0, newImage.Height \ 2 - rectf.Height, newImage.Width, rectf.Height * 2))
-                g.DrawString(msg, New System.Drawing.Font(FontName, fontSize, FontStyle.Regular), New SolidBrush(System.Drawing.Color.FromArgb(alpha:=150, red:=255, green:=255, blue:=255)), New RectangleF(xoffset, yoffset, newImage.Width, rectf.Height))
+                Using msgFont As New Font(FontName, fontSize, FontStyle.Regular), bandBrush As New SolidBrush(Color.FromArgb(120, 40, 40, 40)), textBrush As New SolidBrush(System.Drawing.Color.FromArgb(alpha:=150, red:=255, green:=255, blue:=255))
+                    rectf = g.MeasureString(msg, msgFont)
+                    yoffset = newImage.Height \ 2 - rectf.Height \ 2
+                    xoffset = newImage.Width \ 2 - rectf.Width \ 2
+                    ' The band runs from one text height above the centre to one below, so the
+                    ' centred text sits inside it.
+                    g.FillRectangle(bandBrush, New Rectangle(0, newImage.Height \ 2 - rectf.Height, newImage.Width, rectf.Height * 2))
+                    g.DrawString(msg, msgFont, textBrush, New RectangleF(xoffset, yoffset, newImage.Width, rectf.Height))
+                End Using
             Finally
                 If g IsNot Nothing Then g.Dispose()
             End Try

@@ -335,7 +335,9 @@ Public Class ScreenCaptureForm
 
                     'Find the largest font size that fits the image width
                     For TestFontSize = 6 To 48
-                        TestSize = ImageGraphics.MeasureString(WatermarkText, New Font(WatermarkFont, TestFontSize, FontStyle.Regular))
+                        Using TestFont As New Font(WatermarkFont, TestFontSize, FontStyle.Regular)
+                            TestSize = ImageGraphics.MeasureString(WatermarkText, TestFont)
+                        End Using
                         If TestSize.Width >= CapturedImage.Width Then
                             FontSize = TestFontSize - 1
                             Exit For
@@ -347,16 +349,18 @@ Public Class ScreenCaptureForm
                         FontSize = 48
                     End If
 
-                    TextSize = ImageGraphics.MeasureString(WatermarkText, New Font(WatermarkFont, FontSize, FontStyle.Regular))
-                    ' Integer halves centre the text. For a height of 1080 and a text height of
-                    ' 40, the top is 540 - 20 = 520.
-                    TextTop = CInt(CapturedImage.Height \ 2 - CLng(TextSize.Height) \ 2)
-                    TextLeft = CInt(CapturedImage.Width \ 2 - CLng(TextSize.Width) \ 2)
-                    ' The band is twice the text height and centred on the middle row. For a
-                    ' 1080-high image and 40-high text, the band covers rows 500 to 580 and the
-                    ' text 520 to 560.
-                    ImageGraphics.FillRectangle(New SolidBrush(Color.FromArgb(120, 40, 40, 40)), New Rectangle(0, CInt(CapturedImage.Height \ 2 - TextSize.Height), CapturedImage.Width, CInt(TextSize.Height * 2)))
-                    ImageGraphics.DrawString(WatermarkText, New Font(WatermarkFont, FontSize, FontStyle.Regular), New SolidBrush(Color.FromArgb(150, 255, 255, 255)), New RectangleF(TextLeft, TextTop, CapturedImage.Width, TextSize.Height))
+                    Using TextFont As New Font(WatermarkFont, FontSize, FontStyle.Regular), BandBrush As New SolidBrush(Color.FromArgb(120, 40, 40, 40)), TextBrush As New SolidBrush(Color.FromArgb(150, 255, 255, 255))
+                        TextSize = ImageGraphics.MeasureString(WatermarkText, TextFont)
+                        ' Integer halves centre the text. For a height of 1080 and a text height of
+                        ' 40, the top is 540 - 20 = 520.
+                        TextTop = CInt(CapturedImage.Height \ 2 - CLng(TextSize.Height) \ 2)
+                        TextLeft = CInt(CapturedImage.Width \ 2 - CLng(TextSize.Width) \ 2)
+                        ' The band is twice the text height and centred on the middle row. For a
+                        ' 1080-high image and 40-high text, the band covers rows 500 to 580 and the
+                        ' text 520 to 560.
+                        ImageGraphics.FillRectangle(BandBrush, New Rectangle(0, CInt(CapturedImage.Height \ 2 - TextSize.Height), CapturedImage.Width, CInt(TextSize.Height * 2)))
+                        ImageGraphics.DrawString(WatermarkText, TextFont, TextBrush, New RectangleF(TextLeft, TextTop, CapturedImage.Width, TextSize.Height))
+                    End Using
                 End Using
             End If
 
