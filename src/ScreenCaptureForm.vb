@@ -214,6 +214,7 @@ Public Class ScreenCaptureForm
                         MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Dialogs.WriteLog(ex.Message & " (Browse)")
                     End Try
+                    FolderDialog.Dispose()
             End Select
 
             'Remember the save locations
@@ -249,7 +250,7 @@ Public Class ScreenCaptureForm
         Dim OutputFormat As String = Nothing
         Dim Filename As String
         Dim Grabber As ScreenGrabber
-        Dim CapturedImage As Bitmap
+        Dim CapturedImage As Bitmap = Nothing
         Try
             ' Disabled first so each click causes exactly one capture.
             StartTimer.Enabled = False
@@ -400,6 +401,7 @@ Public Class ScreenCaptureForm
             CapturedImage.Dispose()
             MyBase.Show()
         Catch ex As Exception
+            If CapturedImage IsNot Nothing Then CapturedImage.Dispose()
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             MyBase.Show()
         End Try
