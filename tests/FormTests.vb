@@ -6,6 +6,11 @@ Public Class FormTests
 
     Private ReadOnly Folder As String = NewFolder()
 
+    ''' <summary>
+    ''' Pictures, Documents and Desktop, the list the main window starts with.
+    ''' </summary>
+    Private ReadOnly DefaultFolders As String() = {Environment.GetFolderPath(Environment.SpecialFolder.MyPictures), Environment.GetFolderPath(Environment.SpecialFolder.Personal), Environment.GetFolderPath(Environment.SpecialFolder.Desktop)}
+
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub
@@ -22,7 +27,7 @@ Public Class FormTests
         Assert.Equal(ThemeApplier.PanelBackColor, Main.BackColor)
         Assert.Equal(ThemeApplier.ButtonBackColor, Main.ScreenButton.BackColor)
         Assert.Equal("Define a custom area", Main.AreaButton.Text)
-        Assert.Equal({Environment.GetFolderPath(Environment.SpecialFolder.MyPictures), Environment.GetFolderPath(Environment.SpecialFolder.Personal), Environment.GetFolderPath(Environment.SpecialFolder.Desktop)}, Main.LocationComboBox.Items.Cast(Of String)())
+        Assert.Equal(DefaultFolders, Main.LocationComboBox.Items.Cast(Of String)())
         Assert.Equal(0, Main.LocationComboBox.SelectedIndex)
         Assert.Equal("PNG (.png)", Main.FormatComboBox.Text)
     End Sub
@@ -182,7 +187,7 @@ Public Class FormTests
         Dim LastRun As New ScreenCaptureForm()
         LastRun.Show()
         ErrorBoxCloser.Dispose()
-        Assert.Equal({Environment.GetFolderPath(Environment.SpecialFolder.MyPictures), Environment.GetFolderPath(Environment.SpecialFolder.Personal), Environment.GetFolderPath(Environment.SpecialFolder.Desktop)}, LastRun.LocationComboBox.Items.Cast(Of String)())
+        Assert.Equal(DefaultFolders, LastRun.LocationComboBox.Items.Cast(Of String)())
         Assert.Equal(0, LastRun.LocationComboBox.SelectedIndex)
     End Sub
 
