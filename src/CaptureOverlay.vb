@@ -13,8 +13,8 @@ Public Class CaptureOverlay
     ''' This is the side length of the painted handles and of their hit-test zones, so both stay in
     ''' step.
     ''' </summary>
-    Private penSize As Integer = CInt(15.0F * ControlHelper.zu(Me).Value)
-    Private _cornerBrush As Brush = Brushes.DarkOrange
+    Private handleSize As Integer = CInt(15.0F * ControlHelper.zu(Me).Value)
+    Private _handleBrush As Brush = Brushes.DarkOrange
     Public _restoredTop As Integer = 0
     Public _restoredLeft As Integer = 0
     Public _rightGap As Integer = 0
@@ -67,11 +67,11 @@ Public Class CaptureOverlay
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         Try
             Using e
-                e.Graphics.FillRectangle(_cornerBrush, New Rectangle(0, 0, penSize, penSize))
-                e.Graphics.FillRectangle(_cornerBrush, New Rectangle(Width - penSize, 0, penSize, penSize))
-                e.Graphics.FillRectangle(_cornerBrush, New Rectangle(0, Height - penSize, penSize, penSize))
-                e.Graphics.FillRectangle(_cornerBrush, New Rectangle(Width - penSize, Height - penSize, penSize, penSize))
-                e.Graphics.FillRectangle(_cornerBrush, New Rectangle((Width \ 2) - (penSize \ 2), (Height \ 2) - (penSize \ 2), penSize, penSize))
+                e.Graphics.FillRectangle(_handleBrush, New Rectangle(0, 0, handleSize, handleSize))
+                e.Graphics.FillRectangle(_handleBrush, New Rectangle(Width - handleSize, 0, handleSize, handleSize))
+                e.Graphics.FillRectangle(_handleBrush, New Rectangle(0, Height - handleSize, handleSize, handleSize))
+                e.Graphics.FillRectangle(_handleBrush, New Rectangle(Width - handleSize, Height - handleSize, handleSize, handleSize))
+                e.Graphics.FillRectangle(_handleBrush, New Rectangle((Width \ 2) - (handleSize \ 2), (Height \ 2) - (handleSize \ 2), handleSize, handleSize))
             End Using
             SizeLabel.Text = AppLabels.ajn & "" & Width.ToString() & "" & AppLabels.ajm & "" & Height.ToString()
             GetCoordinates()
@@ -102,49 +102,49 @@ Public Class CaptureOverlay
                 ' Bit 15 is the sign of the cursor's X. Only a negative X, wherever the form lies,
                 ' takes the 65536 back below.
                 If (m.LParam.ToInt32() And 32768) = 0 Then
-                    ' The centre zone reaches penSize on each side of the middle, twice the
+                    ' The centre zone reaches handleSize on each side of the middle, twice the
                     ' painted square. It is tested first, so it wins over a corner on a small
                     ' form.
-                    If pos.X >= ClientSize.Width \ 2 - penSize AndAlso pos.Y >= ClientSize.Height \ 2 - penSize AndAlso pos.X <= ClientSize.Width \ 2 + penSize AndAlso pos.Y <= ClientSize.Height \ 2 + penSize Then
+                    If pos.X >= ClientSize.Width \ 2 - handleSize AndAlso pos.Y >= ClientSize.Height \ 2 - handleSize AndAlso pos.X <= ClientSize.Width \ 2 + handleSize AndAlso pos.Y <= ClientSize.Height \ 2 + handleSize Then
                         m.Result = New IntPtr(HTCAPTION)
                         Return
                     End If
-                    ' Corner zones are penSize squares matching the painted corner handles. These
+                    ' Corner zones are handleSize squares matching the painted corner handles. These
                     ' codes make Windows resize from that corner.
-                    If pos.X >= ClientSize.Width - penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
+                    If pos.X >= ClientSize.Width - handleSize AndAlso pos.Y >= ClientSize.Height - handleSize Then
                         m.Result = New IntPtr(HTBOTTOMRIGHT)
                         Return
                     End If
-                    If pos.X <= penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
+                    If pos.X <= handleSize AndAlso pos.Y >= ClientSize.Height - handleSize Then
                         m.Result = New IntPtr(HTBOTTOMLEFT)
                         Return
                     End If
-                    If pos.X >= ClientSize.Width - penSize AndAlso pos.Y <= penSize Then
+                    If pos.X >= ClientSize.Width - handleSize AndAlso pos.Y <= handleSize Then
                         m.Result = New IntPtr(HTTOPRIGHT)
                         Return
                     End If
-                    If pos.X <= penSize AndAlso pos.Y <= penSize Then
+                    If pos.X <= handleSize AndAlso pos.Y <= handleSize Then
                         m.Result = New IntPtr(HTTOPLEFT)
                         Return
                     End If
                 Else
-                    If pos.X - 65536 >= ClientSize.Width \ 2 - penSize AndAlso pos.Y >= ClientSize.Height \ 2 - penSize AndAlso pos.X - 65536 <= ClientSize.Width \ 2 + penSize AndAlso pos.Y <= ClientSize.Height \ 2 + penSize Then
+                    If pos.X - 65536 >= ClientSize.Width \ 2 - handleSize AndAlso pos.Y >= ClientSize.Height \ 2 - handleSize AndAlso pos.X - 65536 <= ClientSize.Width \ 2 + handleSize AndAlso pos.Y <= ClientSize.Height \ 2 + handleSize Then
                         m.Result = New IntPtr(HTCAPTION)
                         Return
                     End If
-                    If pos.X - 65536 >= ClientSize.Width - penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
+                    If pos.X - 65536 >= ClientSize.Width - handleSize AndAlso pos.Y >= ClientSize.Height - handleSize Then
                         m.Result = New IntPtr(HTBOTTOMRIGHT)
                         Return
                     End If
-                    If pos.X - 65536 <= penSize AndAlso pos.Y >= ClientSize.Height - penSize Then
+                    If pos.X - 65536 <= handleSize AndAlso pos.Y >= ClientSize.Height - handleSize Then
                         m.Result = New IntPtr(HTBOTTOMLEFT)
                         Return
                     End If
-                    If pos.X - 65536 >= ClientSize.Width - penSize AndAlso pos.Y <= penSize Then
+                    If pos.X - 65536 >= ClientSize.Width - handleSize AndAlso pos.Y <= handleSize Then
                         m.Result = New IntPtr(HTTOPRIGHT)
                         Return
                     End If
-                    If pos.X - 65536 <= penSize AndAlso pos.Y <= penSize Then
+                    If pos.X - 65536 <= handleSize AndAlso pos.Y <= handleSize Then
                         m.Result = New IntPtr(HTTOPLEFT)
                         Return
                     End If
