@@ -10,7 +10,7 @@ Public Class ScreenCaptureForm
 
 #Region "Variables"
 
-    Private IsActivated As Boolean = False
+    Private IsFirstActivationDone As Boolean = False
 
     ''' <summary>
     ''' 0 = full screen, 1 = active window, 2 = custom area. It is set in Button_Click and read in
@@ -136,7 +136,7 @@ Public Class ScreenCaptureForm
         Try
             ' This flag makes the setup run on the first activation only. It is unrelated to the
             ' product activation state.
-            If Not IsActivated Then
+            If Not IsFirstActivationDone Then
                 'Get the activation state
                 AppState.State = AppState.GetState()
 
@@ -150,7 +150,7 @@ Public Class ScreenCaptureForm
                     Me.Text = Me.Text & " [Debug]"
                 End If
 
-                IsActivated = True
+                IsFirstActivationDone = True
                 ' Setting the index raises SelectedIndexChanged, which overwrites the stored
                 ' Output_Format with the first item. Every start therefore resets the format to
                 ' "PNG (.png)".
