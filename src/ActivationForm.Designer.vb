@@ -139,7 +139,7 @@ Partial Class ActivationForm
         '
         Me.TrialPicture.BackColor = System.Drawing.Color.Black
         Me.TrialPicture.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TrialPicture.Image = CType(ImageResources.activate_screenshot, System.Drawing.Image)
+        Me.TrialPicture.Image = ImageResources.activate_screenshot
         Me.TrialPicture.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.TrialPicture.Location = New System.Drawing.Point(11, 38)
         Me.TrialPicture.Name = "PictureBox_Trial"
@@ -152,7 +152,7 @@ Partial Class ActivationForm
         '
         Me.ActivatedPicture.BackColor = System.Drawing.Color.Black
         Me.ActivatedPicture.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ActivatedPicture.Image = CType(ImageResources.activate_screenshot, System.Drawing.Image)
+        Me.ActivatedPicture.Image = ImageResources.activate_screenshot
         Me.ActivatedPicture.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.ActivatedPicture.Location = New System.Drawing.Point(360, 38)
         Me.ActivatedPicture.Name = "PictureBox_Activated"
@@ -176,7 +176,7 @@ Partial Class ActivationForm
         'Logo
         '
         Me.Logo.Dock = System.Windows.Forms.DockStyle.Top
-        Me.Logo.Image = CType(ImageResources.ActivationScreen_Header, System.Drawing.Image)
+        Me.Logo.Image = ImageResources.ActivationScreen_Header
         Me.Logo.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.Logo.Location = New System.Drawing.Point(0, 5)
         Me.Logo.Name = "PictureBox_Logo"

@@ -80,7 +80,7 @@ Public Class ActivationForm
 
             Me.TrialPicture.Image = newImage
         Catch ex As Exception
-            Dialogs.ShowError(ex.Message & "")
+            Dialogs.ShowError(ex.Message)
         End Try
     End Sub
 

@@ -133,7 +133,7 @@ Partial Class CaptureOverlay
         'CaptureButton
         '
         Me.CaptureButton.BackColor = System.Drawing.Color.Black
-        Me.CaptureButton.BackgroundImage = CType(ImageResources.aka, System.Drawing.Image)
+        Me.CaptureButton.BackgroundImage = ImageResources.aka
         Me.CaptureButton.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.CaptureButton.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CaptureButton.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(21, Byte), Integer), CType(CType(122, Byte), Integer), CType(CType(234, Byte), Integer))

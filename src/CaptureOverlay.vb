@@ -45,7 +45,7 @@ Public Class CaptureOverlay
             BottomBorder.BackColor = _borderColor
 
         Catch ex As Exception
-            Dialogs.aay(ex.Message & "")
+            Dialogs.aay(ex.Message)
         End Try
     End Sub
 
@@ -60,7 +60,7 @@ Public Class CaptureOverlay
             _rightGap = Screen.PrimaryScreen.Bounds.Width - (_restoredLeft + _restoredWidth)
             _bottomGap = Screen.PrimaryScreen.Bounds.Height - (_restoredTop + _restoredHeight)
         Catch ex As Exception
-            Dialogs.aay(ex.Message & "")
+            Dialogs.aay(ex.Message)
         End Try
     End Sub
 
@@ -73,10 +73,10 @@ Public Class CaptureOverlay
                 e.Graphics.FillRectangle(_handleBrush, New Rectangle(Width - handleSize, Height - handleSize, handleSize, handleSize))
                 e.Graphics.FillRectangle(_handleBrush, New Rectangle((Width \ 2) - (handleSize \ 2), (Height \ 2) - (handleSize \ 2), handleSize, handleSize))
             End Using
-            SizeLabel.Text = AppLabels.ajn & "" & Width.ToString() & "" & AppLabels.ajm & "" & Height.ToString()
+            SizeLabel.Text = AppLabels.ajn & Width.ToString() & AppLabels.ajm & Height.ToString()
             GetCoordinates()
         Catch ex As Exception
-            Dialogs.aay(ex.Message & "")
+            Dialogs.aay(ex.Message)
         End Try
     End Sub
 
@@ -85,7 +85,7 @@ Public Class CaptureOverlay
     ''' </summary>
     Protected Overrides Sub OnLocationChanged(ByVal e As EventArgs)
         ' при изменении поля еще раз перерисовываем размер  и рамку
-        SizeLabel.Text = AppLabels.ajn & "" & Width.ToString() & "" & AppLabels.ajm & "" & Height.ToString()
+        SizeLabel.Text = AppLabels.ajn & Width.ToString() & AppLabels.ajm & Height.ToString()
         GetCoordinates()
     End Sub
 

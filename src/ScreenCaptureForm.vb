@@ -257,7 +257,7 @@ Public Class ScreenCaptureForm
             ' Only "/" in the short date is replaced. Cultures using "." or "-" keep their
             ' separator. The extension is added at save time, and repeats on one day get _1, _2
             ' and so on.
-            Filename = Path.Combine(LocationComboBox.Text, "Screenshot_" & DateTime.Now.ToShortDateString().ToString().Replace("/", "-"))
+            Filename = Path.Combine(LocationComboBox.Text, "Screenshot_" & DateTime.Now.ToShortDateString().Replace("/", "-"))
 
             'Create the output folder if needed
             If Not My.Computer.FileSystem.DirectoryExists(LocationComboBox.Text) Then
@@ -354,12 +354,12 @@ Public Class ScreenCaptureForm
                         TextSize = ImageGraphics.MeasureString(WatermarkText, TextFont)
                         ' Integer halves centre the text. For a height of 1080 and a text height of
                         ' 40, the top is 540 - 20 = 520.
-                        TextTop = CInt(CapturedImage.Height \ 2 - CLng(TextSize.Height) \ 2)
-                        TextLeft = CInt(CapturedImage.Width \ 2 - CLng(TextSize.Width) \ 2)
+                        TextTop = CapturedImage.Height \ 2 - TextSize.Height \ 2
+                        TextLeft = CapturedImage.Width \ 2 - TextSize.Width \ 2
                         ' The band is twice the text height and centred on the middle row. For a
                         ' 1080-high image and 40-high text, the band covers rows 500 to 580 and the
                         ' text 520 to 560.
-                        ImageGraphics.FillRectangle(BandBrush, New Rectangle(0, CInt(CapturedImage.Height \ 2 - TextSize.Height), CapturedImage.Width, CInt(TextSize.Height * 2)))
+                        ImageGraphics.FillRectangle(BandBrush, New Rectangle(0, CapturedImage.Height \ 2 - TextSize.Height, CapturedImage.Width, TextSize.Height * 2))
                         ImageGraphics.DrawString(WatermarkText, TextFont, TextBrush, New RectangleF(TextLeft, TextTop, CapturedImage.Width, TextSize.Height))
                     End Using
                 End Using
