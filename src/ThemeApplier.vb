@@ -25,7 +25,7 @@ Friend Module ThemeApplier
     Public WarningColor As Color = Color.Red
     Public PanelBackColor As Color = Color.FromArgb(255, 52, 60, 75)
     Public TabBackColor As Color = Color.FromArgb(255, 77, 77, 77)
-    Public GroupBoxBackColor As Color = Color.FromArgb(255, 255, 255, 255)
+    Public GroupBoxForeColor As Color = Color.FromArgb(255, 255, 255, 255)
     Public LabelForeColor As Color = Color.FromArgb(255, 255, 255, 255)
     Public LinkColor As Color = Color.FromArgb(255, 255, 255, 255)
     Public CheckBoxForeColor As Color = Color.FromArgb(255, 255, 255, 255)
@@ -107,7 +107,7 @@ Friend Module ThemeApplier
 
             controlList.Clear()
             For Each grp As GroupBox In CollectControlsOfType(controlList, ctrl, GetType(GroupBox))
-                grp.ForeColor = GroupBoxBackColor
+                grp.ForeColor = GroupBoxForeColor
                 grp.FlatStyle = FlatStyle.Flat
             Next
 
